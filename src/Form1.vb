@@ -153,7 +153,7 @@ Public Class Form1
         If WaveView > TotalLineNo Then
             WaveView = TotalLineNo
             MsgBox("設定するライン番号が最大を超えてます", MsgBoxStyle.OkOnly, "注意")
-            TextBox1.Text = CStr(TotalLineNo)
+            TextBox2.Text = CStr(TotalLineNo)
         End If
 
         x = 21
@@ -368,6 +368,18 @@ Public Class Form1
         End If
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If bStartUp = False Then
+            Dim TOFne As Integer = DataNo * Val(TextBox4.Text) / 100
+            Dim WaveMe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
+            ' LineNo is 1-based, so line LineNo is row LineNo - 1.
+            Dim non1 As Integer = CInt(Val(TextBox2.Text)) - 1
+            For non2 As Integer = 0 To WaveMe - 1
+                If non2 + TOFne < DataNo Then
+                    Echo(non1, non2 + TOFne) += EH(non2)
+                End If
+            Next
+            DrawPicture1()
+        End If
     End Sub
 
     '各行の設定にしたがって加えたエコーを表示
@@ -501,7 +513,6 @@ Public Class Form1
         End If
     End Sub
     Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
-        DrawPicture1()
         If bStartUp = False Then
             bFlagShow = True
             DrawPicture1()
