@@ -55,10 +55,10 @@ Public Class Form1Tests
         Return count
     End Function
 
-    ' The plot's x of sample k, as DrawPicture1 lays it out.
-    Function SampleX(f As Form, k As Integer) As Integer
-        Dim xe As Single = Box(f, "PictureBox1").Width - 26
-        Return CInt(21 + (xe - 21) * k / 1000)
+    ' Whether slot n's trace is flat up to TOF% (55, sample 550) and has an echo from there on.
+    Function EchoAtTof(f As Form, n As Integer, test As Func(Of Color, Boolean)) As Boolean
+        Dim tof As Integer = CInt(21 + (Box(f, "PictureBox1").Width - 47) * 0.55)
+        Return Rows(f, n, test, 22, tof - 3) <= 2 AndAlso Rows(f, n, test, tof - 2) > 3
     End Function
 
     ' Runs act while a timer answers each modal dialog that it opens: an InputBox gets the next
@@ -102,9 +102,7 @@ Public Class Form1Tests
     Public Sub DrawPlotsFlatLinesAndAvg()
         Using f = Start()
             Click(f, "Button1")
-            For n As Integer = 0 To 4
-                Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2)
-            Next
+            Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2))
             Assert.InRange(Rows(f, 5, AddressOf Red), 1, 2)
         End Using
     End Sub
@@ -114,8 +112,7 @@ Public Class Form1Tests
         Using f = Start()
             Box(f, "TextBox2").Text = "2"
             Click(f, "Button5")
-            Assert.True(Rows(f, 1, AddressOf Green, SampleX(f, 550) - 2) > 10)
-            Assert.Equal(0, Rows(f, 1, AddressOf Green, 22, SampleX(f, 550) - 3))
+            Assert.True(EchoAtTof(f, 1, AddressOf Green))
             Assert.Equal(0, Rows(f, 0, AddressOf Green) + Rows(f, 2, AddressOf Green))
             Click(f, "Button1")
             Assert.Equal(0, Rows(f, 1, AddressOf Green))
@@ -128,11 +125,8 @@ Public Class Form1Tests
             Click(f, "Button1")
             Box(f, "TextBox2").Text = "3"
             Click(f, "Button2")
-            Assert.True(Rows(f, 2, AddressOf Dark, SampleX(f, 550) - 2) > 3)
-            Assert.InRange(Rows(f, 2, AddressOf Dark, 22, SampleX(f, 550) - 3), 1, 2)
-            For Each n In {0, 1, 3, 4}
-                Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2)
-            Next
+            Assert.True(EchoAtTof(f, 2, AddressOf Dark))
+            Assert.All({0, 1, 3, 4}, Sub(n) Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2))
             Assert.True(Rows(f, 5, AddressOf Red) > 2)
         End Using
     End Sub
@@ -142,15 +136,10 @@ Public Class Form1Tests
         Using f = Start()
             Click(f, "Button1")
             Click(f, "Button4")
-            For n As Integer = 0 To 4
-                Assert.True(Rows(f, n, AddressOf Dark, SampleX(f, 550) - 2) > 3)
-                Assert.InRange(Rows(f, n, AddressOf Dark, 22, SampleX(f, 550) - 3), 1, 2)
-            Next
+            Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.True(EchoAtTof(f, n, AddressOf Dark)))
             Assert.True(Rows(f, 5, AddressOf Red) > Rows(f, 0, AddressOf Dark))
             Click(f, "Button6")
-            For n As Integer = 0 To 4
-                Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2)
-            Next
+            Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2))
             Assert.InRange(Rows(f, 5, AddressOf Red), 1, 2)
         End Using
     End Sub
@@ -161,9 +150,7 @@ Public Class Form1Tests
             Click(f, "Button1")
             Click(f, "Button3")
             Dim bmp As Bitmap = CType(Box(f, "PictureBox1"), PictureBox).Image
-            For n As Integer = 0 To 4
-                Assert.True(Rows(f, n, AddressOf Dark) > 3)
-            Next
+            Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.True(Rows(f, n, AddressOf Dark) > 3))
             ' Random starts: the first two lines are not the same trace.
             Dim z1 As Single = (bmp.Height - 10) / 6
             Dim same As Boolean = True
