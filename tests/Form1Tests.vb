@@ -308,7 +308,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StepRulesKeepBoundsAndTyping()
-        Dim f As New Form1
+        Dim f As Form1 = Start()
         Assert.Equal("1.2", f.MouseWheelChangeTextData("1", 240, 0, 10, 0.1))
         Assert.Equal("0.9", f.MouseWheelChangeTextData("1", -120, 0, 10, 0.1))
         Assert.Equal("5", f.MouseWheelChangeTextData("", 120, 5, 10, 1))
@@ -319,7 +319,18 @@ Public Class Form1Tests
         Assert.Equal("100", f.KeyUpDownChangeTextData("98", 39, 1, 100, 1, 5))
         Assert.Equal("3", f.KeyUpDownChangeTextData("8", 37, 1, 100, 1, 5))
         Assert.Equal("12", f.KeyUpDownChangeTextData("12", 65, 1, 100, 1, 5))
-        f.Dispose()
+        ' With Shift held (pressed on the form's window) any key leaves the text as typed.
+        Process.Start("xdotool", "search --name ""Echos Average"" windowfocus --sync keydown shift").WaitForExit()
+        Try
+            For i As Integer = 1 To 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Next
+            Assert.Equal("5", f.KeyUpDownChangeTextData("5", 38, 1, 100, 1, 5))
+        Finally
+            Process.Start("xdotool", "keyup shift").WaitForExit()
+            f.Dispose()
+        End Try
     End Sub
 
     <Fact>
