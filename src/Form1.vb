@@ -107,10 +107,12 @@ Public Class Form1
                 '出力数値が小数点なら小数点表示をして再表示
                 Dim ss As String = Mid(s, Len(s), 1)
                 ' The handler rewrites the text on every key-up, typing included. Keeping a
-                ' trailing "." lets the user go on to type decimals; otherwise "1." would become
-                ' "1" at once.
+                ' trailing "." (or a trailing zero after it, while the value stands) lets the user go
+                ' on to type decimals; otherwise "1." would become "1", and "0.0" "0", at once.
                 If ss = "." Then
                     sFuture = Trim(Val(d)) & "."
+                ElseIf ss = "0" And InStr(s, ".") > 0 And d = Val(s) Then
+                    sFuture = s
                 Else
                     sFuture = Trim(Val(d))
                 End If
@@ -176,6 +178,9 @@ Public Class Form1
         '設定行にTOFにエコーを加える
         Dim WaveMe As Integer = DataNo * Val(TextBox6.Text) / 100
         Dim EchoMe As Integer = WaveMe * Val(TextBox7.Text)
+        ' EH holds samples 0..DataNo and the preview reads one sample past the echo, so an echo
+        ' longer than DataNo is cut there.
+        If EchoMe > DataNo Then EchoMe = DataNo
         Dim EHf As Single = Val(TextBox8.Text)
         Dim EHt As Single = Val(TextBox9.Text)
         If RadioButton1.Checked = True Then
@@ -267,7 +272,7 @@ Public Class Form1
             If bFlagShow = True And j = WaveView - 1 Then
                 L_x = x
                 R_x = xe
-                y2 = y0 + z1 * (WaveView - 1)
+                y2 = y0 + z1 * (WaveView - sLineNo1)
                 y1 = y2
                 z2 = y2
                 For k = 0 To EchoMe - 1
@@ -283,11 +288,14 @@ Public Class Form1
             End If
         Next
 
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp
         PictureBox1.Refresh()
 
         font.Dispose()
         g.Dispose()
+        brR.Dispose()
+        br.Dispose()
     End Sub
     ''' <summary>
     ''' y(i) = sin(π·Pha + 2π·i/NoOfLamda) · 2·exp(-i/(NoOfLamda·6·Sig)). Sig is ByVal, so the ×6
@@ -393,8 +401,8 @@ Public Class Form1
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If bStartUp = False Then
             Dim j As Integer, k As Integer
-            For j = 0 To TotalLineNo
-                ' Clears sample DataNo and the average row as well.
+            For j = 0 To UBound(Echo)
+                ' Clears every row, those above the current total too, and sample DataNo.
                 For k = 0 To DataNo
                     Echo(j, k) = 0
                 Next k
@@ -439,7 +447,13 @@ Public Class Form1
                 Exit Sub
             End If
 
-            PictureBox1.Image.Save(sg)
+            Dim fmt As ImageFormat = ImageFormat.Png
+            Select Case sName
+                Case ".BMP" : fmt = ImageFormat.Bmp
+                Case ".JPG", ".JPEG" : fmt = ImageFormat.Jpeg
+                Case ".TIF" : fmt = ImageFormat.Tiff
+            End Select
+            PictureBox1.Image.Save(sg, fmt)
             MsgBox("画像を" & vbCrLf & sg & vbCrLf & " として保存しました。", MsgBoxStyle.OkOnly, "情報")
         End If
     End Sub
@@ -650,7 +664,9 @@ Public Class Form1
     Private Sub TextBox12_TextChanged(sender As Object, e As EventArgs) Handles TextBox12.TextChanged
         If bStartUp = False Then
             ' Keeps first + count - 1 ≤ total by raising the total. Example: first 23, count 5
-            ' sets total to 27. Setting TextBox1 fires its own redraw.
+            ' sets total to 27. Setting TextBox1 fires its own redraw. A window past line 100, the
+            ' most that Total takes, is first cut back to end there.
+            If Val(TextBox13.Text) + Val(TextBox12.Text) - 1 > 100 Then TextBox12.Text = CStr(101 - Val(TextBox13.Text))
             If Val(TextBox13.Text) + Val(TextBox12.Text) - 1 > Val(TextBox1.Text) Then
                 MsgBox("全ライン数＞=表示先頭ライン番号+表示ライン数-1 です", MsgBoxStyle.OkOnly, "注意")
                 TextBox1.Text = CStr(Val(TextBox12.Text) + Val(TextBox13.Text) - 1)
@@ -671,6 +687,7 @@ Public Class Form1
 
     Private Sub TextBox13_TextChanged(sender As Object, e As EventArgs) Handles TextBox13.TextChanged
         If bStartUp = False Then
+            If Val(TextBox13.Text) + Val(TextBox12.Text) - 1 > 100 Then TextBox13.Text = CStr(101 - Val(TextBox12.Text))
             If Val(TextBox13.Text) + Val(TextBox12.Text) - 1 > Val(TextBox1.Text) Then
                 MsgBox("全ライン数＞=表示先頭ライン番号+表示ライン数-1 です", MsgBoxStyle.OkOnly, "注意")
                 TextBox1.Text = CStr(Val(TextBox12.Text) + Val(TextBox13.Text) - 1)

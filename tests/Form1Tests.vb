@@ -116,6 +116,11 @@ Public Class Form1Tests
             Assert.Equal(0, Rows(f, 0, AddressOf Green) + Rows(f, 2, AddressOf Green))
             Click(f, "Button1")
             Assert.Equal(0, Rows(f, 1, AddressOf Green))
+            ' With the display starting at line 3, line 3 is the first slot.
+            Box(f, "TextBox13").Text = "3"
+            Box(f, "TextBox2").Text = "3"
+            Click(f, "Button5")
+            Assert.True(EchoAtTof(f, 0, AddressOf Green))
         End Using
     End Sub
 
@@ -138,7 +143,10 @@ Public Class Form1Tests
             Click(f, "Button4")
             Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.True(EchoAtTof(f, n, AddressOf Dark)))
             Assert.True(Rows(f, 5, AddressOf Red) > Rows(f, 0, AddressOf Dark))
+            ' CLR clears the lines above a lowered total too.
+            Box(f, "TextBox1").Text = "3"
             Click(f, "Button6")
+            Box(f, "TextBox1").Text = "25"
             Assert.All({0, 1, 2, 3, 4}, Sub(n) Assert.InRange(Rows(f, n, AddressOf Dark), 1, 2))
             Assert.InRange(Rows(f, 5, AddressOf Red), 1, 2)
         End Using
@@ -228,6 +236,9 @@ Public Class Form1Tests
             Box(f, "TextBox7").Text = "2"
             Assert.Equal(100, dump.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length)
             Assert.True(Rows(f, 0, AddressOf Green) > 10)
+            ' An echo longer than the line is cut at its end.
+            Box(f, "TextBox7").Text = "11"
+            Assert.Equal(500, dump.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length)
         End Using
     End Sub
 
@@ -273,6 +284,12 @@ Public Class Form1Tests
             Assert.Equal({"注意"}, Dialogs(Sub() Box(f, "TextBox12").Text = "10"))
             Assert.Equal("32", Box(f, "TextBox1").Text)
             Assert.Empty(Dialogs(Sub() Box(f, "TextBox13").Text = "20"))
+            ' A window past line 100, the most Total takes, is cut back to end there.
+            Dialogs(Sub() Box(f, "TextBox13").Text = "50")
+            Dialogs(Sub() Box(f, "TextBox12").Text = "60")
+            Assert.Equal({"51", "100"}, {Box(f, "TextBox12").Text, Box(f, "TextBox1").Text})
+            Dialogs(Sub() Box(f, "TextBox13").Text = "60")
+            Assert.Equal("50", Box(f, "TextBox13").Text)
         End Using
     End Sub
 
