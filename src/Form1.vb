@@ -135,7 +135,7 @@ Public Class Form1
         Dim brR As SolidBrush = New SolidBrush(Color.Red)
         Dim pG As Pen = Pens.Green
         Dim br As SolidBrush = New SolidBrush(Color.Black)
-        Dim j, k, m As Integer
+        Dim j, k As Integer
         Dim x, L_x, xs, R_x, xe As Single
         Dim y0, y1, y2, z1, z2 As Single
 
@@ -147,7 +147,6 @@ Public Class Form1
         Dim Scale As Single
         Dim LineAttnuRatio As Single
 
-        m = Val(TextBox4.Text) / 100 * DataNo
         TotalLineNo = Val(TextBox1.Text)
         sLineNo1 = Val(TextBox13.Text)
         TotalDisLine = Val(TextBox12.Text)
@@ -171,7 +170,7 @@ Public Class Form1
         echoHeight = Val(TextBox3.Text) / 100 * z1
         ' Example: TextBox11 = 1 with 25 lines gives 1/√25 = 0.2. This applies to every trace, not
         ' only the average.
-        Scale = Val(TextBox11.Text) / Math.Sqrt(CSng(Val(TextBox1.Text)))
+        Scale = Val(TextBox11.Text) / Math.Sqrt(Val(TextBox1.Text))
         ' The centre of the first slot; each displayed line sits at its slot centre.
         y0 = 5 + z1 / 2
 
