@@ -175,27 +175,27 @@ Public Class Form1
         y0 = 5 + z1 / 2
 
         '設定行にTOFにエコーを加える
-        Dim WaveMe As Integer = DataNo * Val(TextBox6.Text) / 100
-        Dim EchoMe As Integer = WaveMe * Val(TextBox7.Text)
+        Dim WaveNe As Integer = DataNo * Val(TextBox6.Text) / 100
+        Dim EchoNe As Integer = WaveNe * Val(TextBox7.Text)
         ' EH holds samples 0..DataNo and the preview reads one sample past the echo, so an echo
         ' longer than DataNo is cut there.
-        If EchoMe > DataNo Then EchoMe = DataNo
+        If EchoNe > DataNo Then EchoNe = DataNo
         Dim EHf As Single = Val(TextBox8.Text)
         Dim EHt As Single = Val(TextBox9.Text)
         If RadioButton1.Checked = True Then
             ' EH is refilled on every draw and is also what Button3 and Button4 add into the
             ' lines. The added echo therefore always has the shape from the most recent draw, and
             ' after CLR it is rebuilt by the draw that follows.
-            ExpSin(EchoMe, WaveMe, EHt, EHf, EH)
+            ExpSin(EchoNe, WaveNe, EHt, EHf, EH)
         Else
-            GaussianSin(EchoMe, WaveMe, EHt, EHf, EH)
+            GaussianSin(EchoNe, WaveNe, EHt, EHf, EH)
         End If
 
         LineAttnuRatio = Val(TextBox10.Text) '線の減衰
 
         TextBox100.Text = ""
         ' Dumps the second half of the echo as index:value into the hidden TextBox100.
-        For j = EchoMe / 2 To EchoMe - 1
+        For j = EchoNe / 2 To EchoNe - 1
             TextBox100.Text = TextBox100.Text & Format(j, "000") & ":" & Format(EH(j), "0.0000") & vbCrLf
         Next
         '-------------波形描画--------------
@@ -274,7 +274,7 @@ Public Class Form1
                 y2 = y0 + z1 * (WaveView - sLineNo1)
                 y1 = y2
                 z2 = y2
-                For k = 0 To EchoMe - 1
+                For k = 0 To EchoNe - 1
                     L_x = x + xs * (k + TOFne) / DataNo
                     R_x = L_x + xs / DataNo
                     ' The preview is drawn four times larger than line traces so the shape is
@@ -328,19 +328,19 @@ Public Class Form1
         If bStartUp = False Then
             Dim j As Integer, k As Integer, nsRandT As Integer, nsRandL As Integer
             Dim A As Single
-            Dim WaveMe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
-            nsRandL = CInt(DataNo * Rnd()) - WaveMe / 2
+            Dim WaveNe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
+            nsRandL = CInt(DataNo * Rnd()) - WaveNe / 2
             If nsRandL >= DataNo Then nsRandL = DataNo - 1
-            '描画数
-            Dim TotalDisLine As Integer = Val(TextBox5.Text)
+            'ランダムに加える数
+            Dim RandomNo As Integer = Val(TextBox5.Text)
             For k = 0 To TotalLineNo - 1
-                For j = 0 To TotalDisLine - 1
+                For j = 0 To RandomNo - 1
                     nsRandL = DataNo * Rnd()
                     ' Rnd()·1000 rounded to Integer can reach 1000, which has no room for an echo,
                     ' so that start is skipped.
                     If nsRandL < DataNo Then
                         A = Rnd()
-                        For nsRandT = 0 To WaveMe - 1
+                        For nsRandT = 0 To WaveNe - 1
                             ' Clips the echo tail past the last sample. The added echo has a
                             ' random height A in [0, 1) and adds onto whatever the line already
                             ' holds.
@@ -359,15 +359,15 @@ Public Class Form1
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If bStartUp = False Then
             Dim TOFne As Integer = DataNo * Val(TextBox4.Text) / 100
-            Dim WaveMe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
+            Dim WaveNe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
             ' Reads the total from TextBox1 directly, so it matches the value the last draw stored
             ' in TotalLineNo.
-            For non1 As Integer = 0 To CInt(Val(TextBox1.Text)) - 1
-                For non2 As Integer = 0 To WaveMe - 1
+            For nLine As Integer = 0 To CInt(Val(TextBox1.Text)) - 1
+                For nSample As Integer = 0 To WaveNe - 1
                     ' Only the upper bound needs checking, since TOFne is zero or more for a
                     ' non-negative TOF%. The part of the echo past the last sample is dropped.
-                    If non2 + TOFne < DataNo Then
-                        Echo(non1, non2 + TOFne) += EH(non2)
+                    If nSample + TOFne < DataNo Then
+                        Echo(nLine, nSample + TOFne) += EH(nSample)
                     End If
                 Next
             Next
@@ -377,12 +377,12 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If bStartUp = False Then
             Dim TOFne As Integer = DataNo * Val(TextBox4.Text) / 100
-            Dim WaveMe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
+            Dim WaveNe As Integer = CInt(DataNo * Val(TextBox6.Text) / 100) * Val(TextBox7.Text)
             ' LineNo is 1-based, so line LineNo is row LineNo - 1.
-            Dim non1 As Integer = CInt(Val(TextBox2.Text)) - 1
-            For non2 As Integer = 0 To WaveMe - 1
-                If non2 + TOFne < DataNo Then
-                    Echo(non1, non2 + TOFne) += EH(non2)
+            Dim nLine As Integer = CInt(Val(TextBox2.Text)) - 1
+            For nSample As Integer = 0 To WaveNe - 1
+                If nSample + TOFne < DataNo Then
+                    Echo(nLine, nSample + TOFne) += EH(nSample)
                 End If
             Next
             DrawPicture1()
@@ -414,7 +414,7 @@ Public Class Form1
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If bStartUp = False Then
             Dim sg As String = "S:\__temp\pic1.jpg"
-            Dim sName As String
+            Dim sExt As String
             '拡張子チェック
             Do
                 sg = InputBox("ファイルをｴｸｽﾃﾝｼｮﾝを含め指定ください。" + vbCrLf + _
@@ -427,12 +427,12 @@ Public Class Form1
                 Else
                     '拡張子省略時はjpg付加
                     If System.IO.Path.GetExtension(sg) = "" Then sg = sg & ".jpg"
-                    sName = System.IO.Path.GetExtension(sg)
-                    sName = sName.ToUpper
+                    sExt = System.IO.Path.GetExtension(sg)
+                    sExt = sExt.ToUpper
                     ' Anything else loops back to the prompt; Cancel (empty text) leaves without
                     ' saving.
-                    If sName = ".BMP" Or sName = ".JPG" Or _
-                    sName = ".JPEG" Or sName = ".TIF" Or sName = ".PNG" Then
+                    If sExt = ".BMP" Or sExt = ".JPG" Or _
+                    sExt = ".JPEG" Or sExt = ".TIF" Or sExt = ".PNG" Then
                         Exit Do
                     Else
                         MsgBox("ｴｸｽﾃﾝｼｮﾝが不正です！", MsgBoxStyle.OkOnly, "注意")
@@ -447,7 +447,7 @@ Public Class Form1
             End If
 
             Dim fmt As ImageFormat = ImageFormat.Png
-            Select Case sName
+            Select Case sExt
                 Case ".BMP" : fmt = ImageFormat.Bmp
                 Case ".JPG", ".JPEG" : fmt = ImageFormat.Jpeg
                 Case ".TIF" : fmt = ImageFormat.Tiff
