@@ -64,12 +64,12 @@ Public Class Form1
         End If
     End Sub
     '共通処理-----------------------------------------------
-    Public Function MouseWheelChangeTextData(s As String, e As Double, min As Double, max As Double, ss As Double) As String
+    Public Function MouseWheelChangeTextData(s As String, delta As Double, min As Double, max As Double, inc As Double) As String
         Dim sPresent As String
         Dim a As Double = Val(s)
         ' One wheel notch is a delta of 120. Example: delta 240 with step 0.1 adds 0.2. Empty text
         ' reads as 0 and is then clamped to min.
-        a = a + e / 120 * ss
+        a = a + delta / 120 * inc
         If a < min Then a = min
         If a > max Then a = max
         sPresent = Trim(Val(a))
@@ -92,13 +92,13 @@ Public Class Form1
                 'ベース数値
                 Dim d As Double = Val(s)
                 Select Case eKey
-                    Case 38 '↑キー
+                    Case Keys.Up '↑キー
                         d = d + incS
-                    Case 40
+                    Case Keys.Down
                         d = d - incS
-                    Case 33, 39 'pageup→キー
+                    Case Keys.PageUp, Keys.Right 'pageup→キー
                         d = d + incL
-                    Case 34, 37 'pagedown ←キー
+                    Case Keys.PageDown, Keys.Left 'pagedown ←キー
                         d = d - incL
                 End Select
                 '範囲をこえたら範囲内に補正
